@@ -505,7 +505,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Total is price per kilo times weight, written with "N3". That assignment raises
+    ''' Total is price per kilo times weight, written with "N2". That assignment raises
     ''' txtValorTotal_TextChanged, which passes the text through Moeda. Text that cannot be parsed
     ''' in either field leaves the total unchanged.
     ''' </summary>
@@ -516,7 +516,7 @@ Public Class Form1
 
             Dim Total As Double = Valor * Peso
 
-            txtValorTotal.Text = Total.ToString("N3")
+            txtValorTotal.Text = Total.ToString("N2")
 
         Catch ex As Exception
         End Try
