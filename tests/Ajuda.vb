@@ -97,19 +97,15 @@ Public MustInherit Class Ajuda
         Return paginas
     End Function
 
-    Protected Shared Function Pdfs() As String()
-        Directory.CreateDirectory(PastaPdf)
-        Return Directory.GetFiles(PastaPdf, "*.pdf")
-    End Function
-
     ''' <summary>
-    ''' Waits for the PDF that the CUPS "PDF" queue writes for a ticket, gives its text and removes
-    ''' the file. Nothing, when no new file lands within twenty seconds.
+    ''' Waits for the PDF that the CUPS "PDF" queue writes for a ticket printed since desde, gives
+    ''' its text and removes the file. Nothing, when none lands within twenty seconds.
     ''' </summary>
-    Protected Shared Function EsperarTicket(antes As String()) As String
+    Protected Shared Function EsperarTicket(desde As Date) As String
         Dim limite = Now.AddSeconds(20)
+        Directory.CreateDirectory(PastaPdf)
         Do While Now < limite
-            Dim novos = Pdfs().Except(antes).ToArray()
+            Dim novos = Directory.GetFiles(PastaPdf, "*.pdf").Where(Function(pdf) File.GetLastWriteTime(pdf) >= desde.AddSeconds(-1)).ToArray()
             If novos.Length > 0 Then
                 Threading.Thread.Sleep(1000)
                 Dim leitor = Process.Start(New ProcessStartInfo("pdftotext", "-enc UTF-8 -raw """ & novos(0) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})

@@ -37,7 +37,7 @@ Public Class Regras
         Dim f = Abrir()
         Pegar(Of ComboBox)(f, "impressoraComboBox").Text = "PDF"
         Dim paginas = ContarPaginas(f)
-        Dim antes = Pdfs()
+        Dim desde = Now
         Dim peso = Pegar(Of TextBox)(f, "txtPesoDireto")
         peso.Text = "0,410"
         TickCOM(f)
@@ -46,7 +46,7 @@ Public Class Regras
         Assert.Equal(0, paginas.Count)
         TickCOM(f)
         Assert.Equal(1, paginas.Count)
-        Assert.NotNull(EsperarTicket(antes))
+        Assert.NotNull(EsperarTicket(desde))
         peso.Text = "0,000"
         TickCOM(f)
         Assert.StartsWith("COLQUE O PRATO", Texto(f, "lblOrientacao"))
@@ -54,7 +54,7 @@ Public Class Regras
         TickCOM(f)
         TickCOM(f)
         Assert.Equal(2, paginas.Count)
-        Assert.NotNull(EsperarTicket(antes))
+        Assert.NotNull(EsperarTicket(desde))
     End Sub
 
     <Fact>

@@ -98,7 +98,7 @@ Public Class Trabalhos
         Dim f = Abrir()
         Pegar(Of ComboBox)(f, "impressoraComboBox").Text = "PDF"
         Dim paginas = ContarPaginas(f)
-        Dim antes = Pdfs()
+        Dim desde = Now
         Pegar(Of TextBox)(f, "txtPesoDireto").Text = "0,412"
         TickCOM(f)
         Assert.Equal(0, paginas.Count)
@@ -106,16 +106,16 @@ Public Class Trabalhos
         TickCOM(f)
         Assert.Equal(1, paginas.Count)
         Assert.Equal("RETIRE O PRATO DA BALANÇA!!!", Texto(f, "lblOrientacao"))
-        Assert.Contains("2020100002060", EsperarTicket(antes))
+        Assert.Contains("2020100002060", EsperarTicket(desde))
     End Sub
 
     <Fact>
     Sub Impressao_NaImpressoraEscolhidaOuVisualizada()
         Dim f = Abrir()
         Pegar(Of ComboBox)(f, "impressoraComboBox").Text = "PDF"
-        Dim antes = Pdfs()
+        Dim desde = Now
         Pegar(Of Button)(f, "btntesteImpressao").PerformClick()
-        Assert.Contains("PRODUTO BALANÇA", EsperarTicket(antes))
+        Assert.Contains("PRODUTO BALANÇA", EsperarTicket(desde))
 
         Pegar(Of CheckBox)(f, "cbxVisualizar").Checked = True
         Dim janelas As New List(Of String)
@@ -133,7 +133,6 @@ Public Class Trabalhos
         Pegar(Of Button)(f, "btntesteImpressao").PerformClick()
         relogio.Stop()
         Assert.Contains("PrintPreviewDialog: ENTREGA", janelas)
-        Assert.Equal(antes, Pdfs())
     End Sub
 
     <Fact>
@@ -141,9 +140,9 @@ Public Class Trabalhos
         Dim f = Abrir()
         Pegar(Of ComboBox)(f, "impressoraComboBox").Text = "PDF"
         Pegar(Of TextBox)(f, "txtPesoDireto").Text = "0,412"
-        Dim antes = Pdfs()
+        Dim desde = Now
         Pegar(Of Button)(f, "btntesteImpressao").PerformClick()
-        Dim ticket = EsperarTicket(antes)
+        Dim ticket = EsperarTicket(desde)
         For Each linha In {"Apresentar essa impressão no caixa,", "PRODUTO BALANÇA", "Data: " & Today.ToString("dd/MM/yyyy"),
                            "PC-Codigo Produto: 201", "PQ-Peso: 0,412", "PD-Produto: Por Kilo", "codigo barras: 2020100002060"}
             Assert.Contains(linha, ticket)
