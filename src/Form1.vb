@@ -28,10 +28,10 @@ Public Class Form1
     Dim LarguraImpressao_ As Integer
     Dim QuantidadeColuna_ As Integer
     Dim QuatidadeColuna_ As Integer
-    Dim TamCodProduto_ As Integer
-    Dim TamDescProduto_ As Integer
-    Dim TamObsProduto_ As Integer
-    Dim TamVlrProduto_ As Integer
+    Dim TamCodProduto_ As Integer = 9
+    Dim TamDescProduto_ As Integer = 9
+    Dim TamObsProduto_ As Integer = 9
+    Dim TamVlrProduto_ As Integer = 9
     Dim NegCabecalho_ As String
     Dim NegCodProduto_ As String
     Dim NegDescProduto_ As String
@@ -631,7 +631,8 @@ Public Class Form1
 
 
             ' The PV- line must keep weight, price per kilo and total separated by two "/", since
-            ' ImprimirProdutosLinha splits it on them.
+            ' ImprimirProdutosLinha splits it on them. It drops three characters after each product
+            ' prefix, so these lines put three spaces there.
             Texto_Impressao = Chr(13) & Chr(10) _
             & "cabecalho:" & Chr(13) & Chr(10) _
             & "Apresentar essa impressão no caixa," & Chr(13) & Chr(10) _
@@ -645,9 +646,9 @@ Public Class Form1
             & Chr(13) & Chr(10) _
             & "-----" & Chr(13) & Chr(10) _
             & "produtos:" & Chr(13) & Chr(10) _
-            & "PC-Codigo Produto: " & txtCodigo.Text & Chr(13) & Chr(10) _
-            & "PQ-Peso:   " & txtPesoDireto.Text & Chr(13) & Chr(10) _
-            & "PD-Produto: " & txtNomeProduto.Text & Chr(13) & Chr(10) _
+            & "PC-   Codigo Produto: " & txtCodigo.Text & Chr(13) & Chr(10) _
+            & "PQ-   Peso:   " & txtPesoDireto.Text & Chr(13) & Chr(10) _
+            & "PD-   Produto: " & txtNomeProduto.Text & Chr(13) & Chr(10) _
             & "PV-              " & txtPesoDireto.Text & " / " & txtValorKg.Text & " / " & txtValorTotal.Text _
             & Chr(13) & Chr(10) _
             & "-----" & Chr(13) & Chr(10) _

@@ -143,9 +143,11 @@ Public Class Trabalhos
         Dim desde = Now
         Pegar(Of Button)(f, "btntesteImpressao").PerformClick()
         Dim ticket = EsperarTicket(desde)
-        For Each linha In {"Apresentar essa impressão no caixa,", "PRODUTO BALANÇA", "Data: " & Today.ToString("dd/MM/yyyy"),
-                           "PC-Codigo Produto: 201", "PQ-Peso: 0,412", "PD-Produto: Por Kilo", "codigo barras: 2020100002060"}
+        For Each linha In {"Apresentar essa impressão no caixa,", "PRODUTO BALANÇA", "Data: " & Today.ToString("dd/MM/yyyy"), "codigo barras: 2020100002060"}
             Assert.Contains(linha, ticket)
+        Next
+        For Each linha In {"PRODUTOS:", "Codigo Produto: 201", "Peso: 0,412", "Produto: Por Kilo"}
+            Assert.Contains(linha, ticket.Split(vbLf))
         Next
         Assert.Contains("0,412 / 49,99 / 20,60", Pegar(Of String)(f, "Texto_Impressao"))
         Dim leitor As New ZXing.BarcodeReader
