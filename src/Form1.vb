@@ -1754,6 +1754,8 @@ Public Class Form1
             Else
             End If
         Catch ex As Exception
+        Finally
+            PrintDocument1.PrinterSettings.PrintToFile = False
         End Try
 
     End Sub

@@ -157,6 +157,31 @@ Public Class Trabalhos
     End Sub
 
     <Fact>
+    Sub Pdf_DialogoSalvarEDepoisOTicketVoltaAImpressora()
+        Dim f = Abrir()
+        Pegar(Of ComboBox)(f, "impressoraComboBox").Text = "PDF"
+        Dim titulos As New List(Of String)
+        Dim relogio As New Timer With {.Interval = 500}
+        AddHandler relogio.Tick,
+            Sub()
+                For Each janela As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If janela IsNot f Then
+                        relogio.Stop()
+                        titulos.Add(janela.Text)
+                        janela.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                    End If
+                Next
+            End Sub
+        relogio.Start()
+        Pegar(Of Button)(f, "btnPDFTeste").PerformClick()
+        Assert.Equal({"Salvar Arquivo PDF"}, titulos)
+        Assert.False(Pegar(Of Printing.PrintDocument)(f, "PrintDocument1").PrinterSettings.PrintToFile)
+        Dim desde = Now
+        Pegar(Of Button)(f, "btntesteImpressao").PerformClick()
+        Assert.Contains("PRODUTO BALANÇA", EsperarTicket(desde))
+    End Sub
+
+    <Fact>
     Sub Salvar_GravaSeisLinhasQueOProximoInicioLe()
         Dim f = Abrir()
         Pegar(Of TextBox)(f, "txtCodigo").Text = "77"
