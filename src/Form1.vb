@@ -1260,7 +1260,7 @@ Public Class Form1
                         End If
                     End If
                     QuantidadeItem = itemtexto.Length
-                Loop While QuantidadeItem > 1
+                Loop While QuantidadeItem > 0
                 If fimtexto = "" Then
                     fimtexto = RetornoTextoLimitado
                 Else
