@@ -1842,7 +1842,7 @@ Public Class Form1
     ''' </summary>
     Private Sub serialPort1_ErrorReceived(sender As Object, e As System.IO.Ports.SerialErrorReceivedEventArgs) Handles serialPort1.ErrorReceived
         Try
-            txtPesoDireto.Text = "0,000"
+            Me.BeginInvoke(New MethodInvoker(Sub() txtPesoDireto.Text = "0,000"))
             PesoInformado = "0,000"
         Catch
         End Try
