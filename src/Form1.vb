@@ -712,6 +712,7 @@ Public Class Form1
                 .PrintPreviewControl.Zoom = 1
                 .FormBorderStyle = FormBorderStyle.Fixed3D
                 .ShowDialog()
+                .Dispose()
             End With
 
 
