@@ -2026,9 +2026,9 @@ Public Class Form1
             letra = SoNumeros(letra)
             If letra = 0 Then e.Handled = True
             Dim tamanho As Integer
-            tamanho = txtValorKg.TextLength
+            tamanho = txtValorTotal.TextLength
             If tamanho = 4 Then
-                txtValorKg.SelectionStart = sender.TextLength + 1
+                txtValorTotal.SelectionStart = sender.TextLength + 1
             End If
             Dim AllowedCharacters As String = ""
             ' IndexOf on an empty string returns -1 for every character, so all typing in

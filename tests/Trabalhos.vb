@@ -85,7 +85,7 @@ Public Class Trabalhos
         tecla = New KeyPressEventArgs("5"c)
         Chamar(f, "txtValorKg_KeyPress", Nothing, tecla)
         Assert.False(tecla.Handled)
-        Chamar(f, "txtValorTotal_KeyPress", Nothing, tecla)
+        Chamar(f, "txtValorTotal_KeyPress", Pegar(Of TextBox)(f, "txtValorTotal"), tecla)
         Assert.True(tecla.Handled)
         Pegar(Of TextBox)(f, "txtPesoDireto").Text = "0,4125"
         Assert.Equal("4,125", Texto(f, "txtPesoDireto"))
