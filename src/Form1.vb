@@ -1700,7 +1700,7 @@ Public Class Form1
 
         Try
             svfd1.Title = "Salvar Arquivo PDF"
-            svfd1.Filter = "Pdf File|.pdf"
+            svfd1.Filter = "Pdf File|*.pdf"
 
             ' Inserir filtro de tipo de arquivo à ser salvo.
 
