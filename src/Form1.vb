@@ -1893,6 +1893,7 @@ Public Class Form1
             MsgBox("Salvo com sucesso!")
 
         Catch ex As Exception
+            MsgBox("Erro ao Salvar: " & ex.ToString)
         End Try
     End Sub
 
