@@ -100,13 +100,12 @@ Public Class Form1
             ' Determinar se as portas em comboBox são as mesmas dos retornados por System.IO.Ports.SerialPort.GetPortNames()
             If (comboBox1.Items.Count = System.IO.Ports.SerialPort.GetPortNames().Length) Then
                 For Each s As String In System.IO.Ports.SerialPort.GetPortNames()
-                    ' Interlocked.Increment runs before numPorts - 1 is evaluated. With numPorts
-                    ' at 0, the first argument is 1, numPorts becomes 1 and the second argument is
-                    ' 0, so Math.Min gives 0. The items are therefore compared at indexes 0, 1, 2
-                    ' in the order GetPortNames returns them.
-                    If Not comboBox1.Items(Math.Min(System.Threading.Interlocked.Increment(numPorts), numPorts - 1)).Equals(s) Then
+                    ' The items are compared at indexes 0, 1, 2 in the order GetPortNames returns
+                    ' them.
+                    If Not comboBox1.Items(numPorts).Equals(s) Then
                         PortasAlteradas = True
                     End If
+                    numPorts += 1
                 Next
             Else
                 PortasAlteradas = True
