@@ -440,7 +440,7 @@ Public Class Form1
                 impressoraComboBox.Items.Add(impressora)
             Next
             ' Runs after the printer list is filled, so the saved printer name has items to match.
-            DescriptografarAcessobancoDados()
+            CarregarConfiguracao()
 
             Try
                 ' With no printer chosen, the settings panel is shown at 30/70; otherwise the
@@ -1864,7 +1864,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Writes six lines in a fixed order, replacing any earlier file.
-    ''' DescriptografarAcessobancoDados reads them by position, not by label, so both lists must
+    ''' CarregarConfiguracao reads them by position, not by label, so both lists must
     ''' keep the same order.
     ''' </summary>
     Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
@@ -1900,7 +1900,7 @@ Public Class Form1
     ''' Loads the six settings from Configuracao.txt beside the executable. Returns False when the
     ''' file is missing or empty, and the controls then keep their designer values.
     ''' </summary>
-    Public Function DescriptografarAcessobancoDados()
+    Public Function CarregarConfiguracao()
         Dim LinhaLida As String
         Dim ContadorLinhas As Integer = 0
         Dim pasta As String = ""
