@@ -377,9 +377,9 @@ Public Class Form1
 
                 Separador = Chr(27)
 
-                Dim commalist As String() = text.Split(Separador)
+                Dim Segmentos As String() = text.Split(Separador)
 
-                For Each s As String In commalist
+                For Each s As String In Segmentos
                     Try
                         'Peso
                         Dim LinhaTextoLido As String = s
