@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rules, branches and error paths that the jobs rest on.
+''' The rules, branches and error paths under what the scale's window does.
 ''' </summary>
 Public Class Regras
     Inherits Ajuda

@@ -1,5 +1,5 @@
 ''' <summary>
-''' One test for each job of the scale's window, driven through Form1 as the program joins it.
+''' What the scale's window does, one test each, driven through Form1 as the program starts it.
 ''' </summary>
 Public Class Trabalhos
     Inherits Ajuda
